@@ -209,12 +209,12 @@ Public Class frmRHEED
 
         net = NetType.oblique
         ' Comparisons are exact, and later tests override earlier ones. Equal lengths give rhombic
-        ' unless the angle is exactly 60 (hexagonal) or 90 (square); 90 with unequal lengths gives
-        ' rectangular. An angle of 120 with equal lengths therefore stays rhombic.
+        ' unless the angle is exactly 60 or 120 (hexagonal) or 90 (square); 90 with unequal lengths
+        ' gives rectangular.
         If _surface.UnitVecLengthA = _surface.UnitVecLengthB Then
             net = NetType.rhombic
         End If
-        If _surface.UnitVecAngle = 60 And _
+        If (_surface.UnitVecAngle = 60 Or _surface.UnitVecAngle = 120) And _
             _surface.UnitVecLengthA = _surface.UnitVecLengthB Then
             net = NetType.hexagonal
         End If

@@ -155,6 +155,7 @@ Public Class MainWindowTests
     ' The rules.
 
     <Theory>
+    <InlineData(120, 2.6044, 2.6044, True, False, True)>
     <InlineData(90, 2.6044, 2.6044, False, True, True)>
     <InlineData(90, 2.6044, 3.0, False, False, True)>
     <InlineData(100, 2.6044, 2.6044, False, False, True)>
@@ -163,6 +164,14 @@ Public Class MainWindowTests
                                                              c3 As Boolean, c4 As Boolean, sigma As Boolean)
         StartWith(angle, lengthA, lengthB, 1, 0, 0, 1)
         Assert.Equal({c3, c4, sigma}, {Main.chkC3.Enabled, Main.chkC4.Enabled, Main.chkSigma.Enabled})
+    End Sub
+
+    <Fact>
+    Public Sub C3_adds_the_rotated_domains_of_a_2x1_cell_on_the_hexagonal_mesh()
+        StartWith(120, 2.6044, 2.6044, 2, 0, 0, 1)
+        Dim spots As Integer = Count(Main.picReciprocalLattice.Image, Color.Red)
+        Main.chkC3.Checked = True
+        Assert.True(Count(Main.picReciprocalLattice.Image, Color.Red) > spots)
     End Sub
 
     <Fact>
