@@ -292,7 +292,7 @@ Public Class frmSurfaceSetting
         '
         ax = al
         ay = 0
-        bx = -bl * Math.Cos((180 - angle) * Math.PI / 180)
+        bx = bl * Math.Cos(angle * Math.PI / 180)
         by = bl * Math.Sin(angle * Math.PI / 180)
         '
         Do
