@@ -70,13 +70,14 @@ Module Ui
 
     ''' <summary>Counts the pixels of this colour, in area or in the whole image.</summary>
     Function Count(image As Image, color As Color, Optional area As Rectangle = Nothing) As Integer
-        Dim bmp As Bitmap = image
+        Dim bmp As Bitmap = image, n As Integer
         If area.IsEmpty Then area = New Rectangle(0, 0, bmp.Width, bmp.Height)
         For y As Integer = area.Top To area.Bottom - 1
             For x As Integer = area.Left To area.Right - 1
-                If bmp.GetPixel(x, y).ToArgb() = color.ToArgb() Then Count += 1
+                If bmp.GetPixel(x, y).ToArgb() = color.ToArgb() Then n += 1
             Next
         Next
+        Return n
     End Function
 
     ''' <summary>A copy of every pixel, to compare a picture before and after a change.</summary>
