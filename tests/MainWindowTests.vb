@@ -5,7 +5,7 @@ Public Class MainWindowTests
     ''' <summary>Answers the picture's file dialog with this path, after checking the name it proposes.</summary>
     Private Function SaveAs(path As String, Optional proposed As String = Nothing) As Action
         Return Sub()
-                   Dim name As ComboBox = Find(Of ComboBox)(Top()).Parent.Controls.OfType(Of ComboBox)().
+                   Dim name As ComboBox = Top().Controls.OfType(Of ComboBox)().
                        First(Function(c) c.Text <> "" AndAlso Not c.Text.StartsWith("Bitmap"))
                    If proposed IsNot Nothing Then Assert.Equal(proposed, name.Text)
                    name.Text = path
