@@ -178,6 +178,8 @@ Public Class frmRHEED
     Private RHEEDSPOTBrush As New Drawing.SolidBrush(Drawing.Color.GreenYellow)
     Private RHEEDSHADOWBrush As New Drawing.SolidBrush(Drawing.Color.Black)
     Private ScalePen As New Drawing.Pen(Drawing.Color.Red)
+    Private ScaleFont As New Drawing.Font(Drawing.FontFamily.GenericSansSerif, 10, Drawing.GraphicsUnit.Pixel)
+    Private ScaleBrush As New Drawing.SolidBrush(Drawing.Color.Red)
 
     ''' <summary>
     ''' The drawing code ties the horizon at row 250 and the reciprocal origin at 200.5 to these
@@ -290,9 +292,10 @@ Public Class frmRHEED
         Dim i As Integer, a As Integer, b As Integer, ia As Integer, ib As Integer
         Dim det As Integer
         Dim ch() As Object
-        ' det is rounded into an Integer. SS must have a positive integer determinant, because det
-        ' sizes the arrays and bounds both loops. The identity gives one offset at (0, 0).
-        det = _surface.SS.Determinant()
+        ' det is rounded into an Integer. Its absolute value is taken, because det sizes the arrays
+        ' and bounds both loops; the offsets mod det are the same set for either sign of the
+        ' determinant. The identity gives one offset at (0, 0).
+        det = Math.Abs(_surface.SS.Determinant())
         Max_slp = det * det
         ReDim slp_a(Max_slp - 1)
         ReDim ch(Max_slp - 1)
@@ -741,8 +744,7 @@ Public Class frmRHEED
             gr1.DrawLine(ScalePen, 100, 275, _
                 CSng(100 + unitlength2 * unit1 * _beemsetting.Scale), 275)
             gr1.DrawString(Format(unitlength2 * unit1, "") & "cm", _
-                New Drawing.Font(Drawing.FontFamily.GenericSansSerif, 10, Drawing.GraphicsUnit.Pixel), _
-                New Drawing.SolidBrush(Drawing.Color.Red), New Drawing.RectangleF(150, 280, 100, 20))
+                ScaleFont, ScaleBrush, New Drawing.RectangleF(150, 280, 100, 20))
         End If
 
         If picReciprocalLattice.Image Is bitRL1 Then

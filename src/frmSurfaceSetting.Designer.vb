@@ -325,6 +325,7 @@ Partial Class frmSurfaceSetting
         Me.numRecpAngle.Font = New System.Drawing.Font("MS UI Gothic", 16.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.numRecpAngle.Location = New System.Drawing.Point(32, 40)
         Me.numRecpAngle.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
+        Me.numRecpAngle.Minimum = New Decimal(New Integer() {180, 0, 0, -2147483648})
         Me.numRecpAngle.Name = "numRecpAngle"
         Me.numRecpAngle.Size = New System.Drawing.Size(88, 29)
         Me.numRecpAngle.TabIndex = 1
@@ -722,6 +723,7 @@ Partial Class frmSurfaceSetting
         Me.numRealAngle.Font = New System.Drawing.Font("MS UI Gothic", 16.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.numRealAngle.Location = New System.Drawing.Point(32, 40)
         Me.numRealAngle.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
+        Me.numRealAngle.Minimum = New Decimal(New Integer() {180, 0, 0, -2147483648})
         Me.numRealAngle.Name = "numRealAngle"
         Me.numRealAngle.Size = New System.Drawing.Size(88, 29)
         Me.numRealAngle.TabIndex = 1

@@ -137,9 +137,10 @@ Public Class frmSurfaceSetting
         End If
         _surfacecollection.RemoveAt(_Index)
         SetMaterial()
-        ' SelectedIndex = 0 needs at least one item and throws on an empty list. Each assignment
-        ' fires the handlers below, which refill the dependent lists and load the first matching
-        ' surface.
+        ' SelectedIndex = 0 needs at least one item, so an emptied library leaves the lists empty
+        ' and the editors as they are. Each assignment fires the handlers below, which refill the
+        ' dependent lists and load the first matching surface.
+        If cmbBulkMaterial.Items.Count = 0 Then Exit Sub
         cmbBulkMaterial.SelectedIndex = 0
         cmbOrientation.SelectedIndex = 0
         cmbWood.SelectedIndex = 0
@@ -204,6 +205,7 @@ Public Class frmSurfaceSetting
                 If Not cmbWood.Items.Contains(_surfacecollection(i).WoodsNotation) Then cmbWood.Items.Add(_surfacecollection(i).WoodsNotation)
             End If
         Next
+        cmbWood.SelectedIndex = 0
         cmbWood.EndUpdate()
     End Sub
 
@@ -221,7 +223,8 @@ Public Class frmSurfaceSetting
                 If Not cmbWood.Items.Contains(_surfacecollection(i).WoodsNotation) Then cmbWood.Items.Add(_surfacecollection(i).WoodsNotation)
             End If
         Next
-        cmbWood.SelectedIndex = 0
+        ' A typed material that the library lacks has no notation for this orientation.
+        If cmbWood.Items.Count > 0 Then cmbWood.SelectedIndex = 0
         cmbWood.EndUpdate()
     End Sub
 
@@ -260,7 +263,7 @@ Public Class frmSurfaceSetting
         ' programmatic changes instead of recalculating from half-updated fields.
         bCaliculating = True
         ' NumericUpDown.Value rejects values outside Minimum..Maximum. Lengths must stay within
-        ' 0.01 to 100, the angle within 0 to 360, and coefficients within -200 to 200.
+        ' 0.01 to 100, the angle within -180 to 360, and coefficients within -200 to 200.
         numRealAngle.Value = CType(angle, Decimal)
         numRealALength.Value = CType(al, Decimal)
         numRealBLength.Value = CType(bl, Decimal)
@@ -524,8 +527,8 @@ Public Class frmSurfaceSetting
             ' example, with a unit square cell at 40 px/nm, sspc = 2.5 and ic3 = 2. Points past
             ' the edge are clipped when drawn.
             sspc = 100 / xyspc / (ax * by - ay * bx)
-            ic3 = CType((Math.Abs(by) + Math.Abs(bx)) * sspc, Integer)
-            ic4 = CType((Math.Abs(ay) + Math.Abs(ax)) * sspc, Integer)
+            ic3 = CType(Math.Abs((Math.Abs(by) + Math.Abs(bx)) * sspc), Integer)
+            ic4 = CType(Math.Abs((Math.Abs(ay) + Math.Abs(ax)) * sspc), Integer)
             For ic1 = -ic3 To ic3
                 For ic2 = -ic4 To ic4
                     Dim sx As Integer = CType(Math.Round((ic1 * ax + ic2 * bx) * xyspc), Integer)

@@ -186,6 +186,16 @@ Public Class MainWindowTests
         Assert.True(spots(1) > 0 AndAlso spots(2) > spots(1))
     End Sub
 
+    <Fact>
+    Public Sub A_superstructure_matrix_of_either_handedness_gives_its_spots()
+        StartWith(90, 2.6044, 2.6044, 1, 1, -1, 1)
+        Dim spots As Integer = Count(Main.picReciprocalLattice.Image, Color.Red)
+        Main.Close()
+        StartWith(90, 2.6044, 2.6044, 1, 1, 1, -1)
+        Assert.True(spots > 0)
+        Assert.Equal(spots, Count(Main.picReciprocalLattice.Image, Color.Red))
+    End Sub
+
     <Theory>
     <InlineData(100, 100, "1cm")>
     <InlineData(25, 50, "2cm")>

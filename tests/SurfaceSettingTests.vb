@@ -58,6 +58,8 @@ Public Class SurfaceSettingTests
                 Assert.Equal({"3", "3", "3", "3"}, {D.txtRecpBase.Text, D.txtRecpBase2.Text, D.txtRecpBase3.Text, D.txtRecpBase4.Text})
                 D.numRealAngle.Value = 100 : D.numRealALength.Value = 2
                 Assert.Equal({80D, 0.5D}, {D.numRecpAngle.Value, D.numRecpALength.Value})
+                D.numRealAngle.Value = 200
+                Assert.Equal(-20D, D.numRecpAngle.Value)
                 Assert.True(D.btnSave.Enabled)
                 D.numRealAsA.Value = 0 : D.numRealAsB.Value = 0
                 Assert.False(D.btnSave.Enabled)
@@ -74,6 +76,8 @@ Public Class SurfaceSettingTests
                 Assert.NotEqual(drawing, Pixels(D.picRecpLattice.Image))
                 Assert.Equal({90D, 2D}, {D.numRealAngle.Value, D.numRealALength.Value})
                 Assert.Equal({1D, 0D, 0D, 3D}, Matrix(True))
+                D.numRecpAngle.Value = 200
+                Assert.Equal(-20D, D.numRealAngle.Value)
                 D.btnClose.PerformClick()
             End Sub)
     End Sub
@@ -105,6 +109,9 @@ Public Class SurfaceSettingTests
                 Assert.Equal("2x1", D.cmbWood.Text)
                 Assert.Equal(90D, D.numRealAngle.Value)
                 Assert.Equal({2D, 0D, 0D, 1D}, Matrix(True))
+                D.cmbBulkMaterial.Text = "Ge"
+                D.cmbOrientation.SelectedItem = "111"
+                Assert.Empty(D.cmbWood.Items)
                 D.btnClose.PerformClick()
             End Sub)
     End Sub
@@ -130,7 +137,7 @@ Public Class SurfaceSettingTests
     End Sub
 
     <Fact>
-    Public Sub Delete_removes_the_chosen_surface_after_OK()
+    Public Sub Delete_removes_the_chosen_surface_after_OK_down_to_the_last_one()
         OpenDialog("1x1",
             Sub()
                 D.cmbWood.SelectedItem = "7x7"
@@ -140,6 +147,16 @@ Public Class SurfaceSettingTests
             Sub()
                 Assert.Equal({"1x1", "/3x/3-R30", "2x1"}, Notations())
                 Assert.Equal({"1x1", "/3x/3-R30"}, D.cmbWood.Items.Cast(Of String)())
+                D.btnDelete.PerformClick()
+            End Sub,
+            Sub() Answer("OK"),
+            Sub() D.btnDelete.PerformClick(),
+            Sub() Answer("OK"),
+            Sub() D.btnDelete.PerformClick(),
+            Sub() Answer("OK"),
+            Sub()
+                Assert.Empty(Notations())
+                Assert.Empty(D.cmbBulkMaterial.Items)
                 D.btnClose.PerformClick()
             End Sub)
     End Sub
