@@ -37,7 +37,7 @@ Public Class frmSurfaceSetting
     Private SSLBrush As New SolidBrush(Color.Red)
     Private OBrush As New SolidBrush(Color.Orange)
 
-    Private Sub frmSampleSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSurfaceSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '
         _frmRHEED = CType(Me.Owner, frmRHEED)
         _surfacecollection = _frmRHEED._surfacecollection
@@ -62,7 +62,7 @@ Public Class frmSurfaceSetting
         DrawLattice()
     End Sub
 
-    Private Sub frmSampleSetting_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmSurfaceSetting_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' Hands the edited list back to the owner when the form closes.
         _frmRHEED._surfacecollection = _surfacecollection
     End Sub
