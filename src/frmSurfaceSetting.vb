@@ -291,7 +291,7 @@ Public Class frmSurfaceSetting
     End Sub
 
     Sub Regularize()
-        Dim i As Boolean
+        Dim bChanged As Boolean
         '
         ax = al
         ay = 0
@@ -299,7 +299,7 @@ Public Class frmSurfaceSetting
         by = bl * Math.Sin(angle * Math.PI / 180)
         '
         Do
-            i = False
+            bChanged = False
             ' Int(x + 0.5) rounds bx/ax to the nearest integer, so bx ends up within half of ax.
             ' For example, angle 60 with al = bl = 1 gives bx = 0.5, k = 1, bx = -0.5, so the cell
             ' becomes 120 degrees. AsA and BsA absorb k times the b coefficients, so A_s and B_s
@@ -323,9 +323,9 @@ Public Class frmSurfaceSetting
                 A = BsA
                 BsA = BsB
                 BsB = A
-                i = True
+                bChanged = True
             End If
-        Loop While i
+        Loop While bChanged
 
         ' Keeps b in the upper half-plane so that Atan2 below yields 0..180 degrees. Negating b
         ' flips the sign of its coefficients, which keeps A_s and B_s unchanged.
@@ -345,7 +345,7 @@ Public Class frmSurfaceSetting
         ub = AsA * BsB - AsB * BsA
         If ub <> 0 Then
             Do
-                i = False
+                bChanged = False
                 ' This is a reduction on the integer coefficient pairs, not on real-space lengths.
                 ' A row is replaced by its difference or sum with the other row when that pair is
                 ' shorter. Row operations keep ub, and every change strictly lowers a non-negative
@@ -353,39 +353,39 @@ Public Class frmSurfaceSetting
                 If ((AsA - BsA) * (AsA - BsA) + (AsB - BsB) * (AsB - BsB)) < (AsA * AsA + AsB * AsB) Then
                     AsA = AsA - BsA
                     AsB = AsB - BsB
-                    i = True
+                    bChanged = True
                 End If
                 If ((AsA - BsA) * (AsA - BsA) + (AsB - BsB) * (AsB - BsB)) < (BsA * BsA + BsB * BsB) Then
                     BsA = BsA - AsA
                     BsB = BsB - AsB
-                    i = True
+                    bChanged = True
                 End If
                 If ((AsA + BsA) * (AsA + BsA) + (AsB + BsB) * (AsB + BsB)) < (AsA * AsA + AsB * AsB) Then
                     AsA = AsA + BsA
                     AsB = AsB + BsB
-                    i = True
+                    bChanged = True
                 End If
                 If ((AsA + BsA) * (AsA + BsA) + (AsB + BsB) * (AsB + BsB)) < (BsA * BsA + BsB * BsB) Then
                     BsA = BsA + AsA
                     BsB = BsB + AsB
-                    i = True
+                    bChanged = True
                 End If
-            Loop While i
+            Loop While bChanged
             ' Swapping A_s and B_s makes the a coefficient of A_s nonzero. This and the sign flips
             ' below can change the sign of ub; CalcRecp recomputes it.
             If AsA = 0 Then
                 AsA = BsA
                 BsA = 0
-                Dim j As Double = AsB
+                Dim j As Integer = AsB
                 AsB = BsB
-                BsB = CType(j, Integer)
+                BsB = j
             End If
             If BsB = 0 Then
                 BsB = AsB
                 AsB = 0
-                Dim j As Double = AsA
+                Dim j As Integer = AsA
                 AsA = BsA
-                BsA = CType(j, Integer)
+                BsA = j
             End If
             If AsA < 0 Then
                 AsA = -AsA
