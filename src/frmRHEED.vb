@@ -97,9 +97,8 @@ Public Class frmRHEED
         End Function
         ''' <summary>
         ''' A singular matrix gives infinite or NaN entries, because Double division does not throw.
-        ''' The result is returned as Object and unboxed to Matrix by the callers.
         ''' </summary>
-        Function Inverse()
+        Function Inverse() As Matrix
             Dim inv As Matrix
             Dim det As Double
             det = Me.a * Me.d - Me.b * Me.c
