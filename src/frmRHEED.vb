@@ -12,11 +12,8 @@ Public Class frmRHEED
     Private slp_a() As Vector
     Private slp_k() As Vector
     Private slp_D As New ArrayList
-    Private kunitveclength As Double
     Private kunitvectorA As Vector
     Private kunitvectorB As Vector
-    Private ABtoXY As Matrix
-    Private XYtoAB As Matrix
     Private SampleAngle As Double
 
     Private _beemsetting As BeemSetting
@@ -277,12 +274,6 @@ Public Class frmRHEED
             Matrix.Rotation(-theta * Math.PI / 180).Operate( _
             New Vector(0, 1 / _surface.UnitVecLengthA))
         kunitvectorB = New Vector(0, 1 / _surface.UnitVecLengthB)
-
-        ABtoXY.a = kunitvectorA.x
-        ABtoXY.b = kunitvectorB.x
-        ABtoXY.c = kunitvectorA.y
-        ABtoXY.d = kunitvectorB.y
-        XYtoAB = ABtoXY.Inverse()
     End Sub
 
     Private Sub CalcSuperLatticePoint()
@@ -539,7 +530,6 @@ Public Class frmRHEED
         ' The sample rotation turns the lattice vectors and every domain offset together, so the
         ' whole pattern rotates about the origin.
         Dim ro1 As Matrix = Matrix.Rotation(SampleAngle * Math.PI / 180)
-        Dim ro2 As Matrix = Matrix.Rotation(-SampleAngle * Math.PI / 180)
         Dim kunit1 As Vector = ro1.Operate(kunitvectorA)
         Dim kunit2 As Vector = ro1.Operate(kunitvectorB)
 
