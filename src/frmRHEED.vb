@@ -558,60 +558,59 @@ Public Class frmRHEED
         Ld = _beemsetting.ScreenDistance
         bdashc = 250 / _beemsetting.Scale
 
-        Dim scr(), scrxy(), scr1(), scrxy1(), scr2(), scrxy2(), scr3(), scrxy3(), scr4(), scrxy4() As Vector
+        Dim scr, scrxy, scr1, scrxy1, scr2, scrxy2, scr3, scrxy3, scr4, scrxy4 As Vector
         Dim max_x, max_y, min_x, min_y As Integer
 
-        ReDim scr(0), scrxy(0), scr1(0), scrxy1(0), scr2(0), scrxy2(0), scr3(0), scrxy3(0), scr4(0), scrxy4(0)
         ' Scaled directions to the screen centre and edges, offset by k2x, are taken back to
         ' lattice indices. The floored extremes bound the RHEED loops to rods near the visible
         ' screen.
-        scr(0).x = k1x * 0 / Math.Sqrt(Ld * Ld) : scr(0).y = -k1x * Ld / Math.Sqrt(Ld * Ld) - k2x
-        scr1(0).x = k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld) : scr1(0).y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld) - k2x
-        scr2(0).x = k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) : scr2(0).y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) - k2x
-        scr3(0).x = -k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld) : scr3(0).y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld) - k2x
-        scr4(0).x = -k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) : scr4(0).y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) - k2x
+        scr.x = k1x * 0 / Math.Sqrt(Ld * Ld) : scr.y = -k1x * Ld / Math.Sqrt(Ld * Ld) - k2x
+        scr1.x = k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld) : scr1.y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld) - k2x
+        scr2.x = k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) : scr2.y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) - k2x
+        scr3.x = -k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld) : scr3.y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld) - k2x
+        scr4.x = -k1x * adashb / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) : scr4.y = -k1x * Ld / Math.Sqrt(adashb * adashb + Ld * Ld + bdashc * bdashc) - k2x
 
-        scrxy(0) = T2.Operate(scr(0))
-        scrxy1(0) = T2.Operate(scr1(0))
-        scrxy2(0) = T2.Operate(scr2(0))
-        scrxy3(0) = T2.Operate(scr3(0))
-        scrxy4(0) = T2.Operate(scr4(0))
+        scrxy = T2.Operate(scr)
+        scrxy1 = T2.Operate(scr1)
+        scrxy2 = T2.Operate(scr2)
+        scrxy3 = T2.Operate(scr3)
+        scrxy4 = T2.Operate(scr4)
 
-        max_x = Int(scrxy(0).x)
-        If Int(scrxy1(0).x) > max_x Then max_x = Int(scrxy1(0).x)
-        If Int(scrxy2(0).x) > max_x Then max_x = Int(scrxy2(0).x)
-        If Int(scrxy3(0).x) > max_x Then max_x = Int(scrxy3(0).x)
-        If Int(scrxy4(0).x) > max_x Then max_x = Int(scrxy4(0).x)
+        max_x = Int(scrxy.x)
+        If Int(scrxy1.x) > max_x Then max_x = Int(scrxy1.x)
+        If Int(scrxy2.x) > max_x Then max_x = Int(scrxy2.x)
+        If Int(scrxy3.x) > max_x Then max_x = Int(scrxy3.x)
+        If Int(scrxy4.x) > max_x Then max_x = Int(scrxy4.x)
 
-        max_y = Int(scrxy(0).y)
-        If Int(scrxy1(0).y) > max_y Then max_y = Int(scrxy1(0).y)
-        If Int(scrxy2(0).y) > max_y Then max_y = Int(scrxy2(0).y)
-        If Int(scrxy3(0).y) > max_y Then max_y = Int(scrxy3(0).y)
-        If Int(scrxy4(0).y) > max_y Then max_y = Int(scrxy4(0).y)
+        max_y = Int(scrxy.y)
+        If Int(scrxy1.y) > max_y Then max_y = Int(scrxy1.y)
+        If Int(scrxy2.y) > max_y Then max_y = Int(scrxy2.y)
+        If Int(scrxy3.y) > max_y Then max_y = Int(scrxy3.y)
+        If Int(scrxy4.y) > max_y Then max_y = Int(scrxy4.y)
 
-        min_x = Int(scrxy(0).x)
-        If Int(scrxy1(0).x) < min_x Then min_x = Int(scrxy1(0).x)
-        If Int(scrxy2(0).x) < min_x Then min_x = Int(scrxy2(0).x)
-        If Int(scrxy3(0).x) < min_x Then min_x = Int(scrxy3(0).x)
-        If Int(scrxy4(0).x) < min_x Then min_x = Int(scrxy4(0).x)
+        min_x = Int(scrxy.x)
+        If Int(scrxy1.x) < min_x Then min_x = Int(scrxy1.x)
+        If Int(scrxy2.x) < min_x Then min_x = Int(scrxy2.x)
+        If Int(scrxy3.x) < min_x Then min_x = Int(scrxy3.x)
+        If Int(scrxy4.x) < min_x Then min_x = Int(scrxy4.x)
 
-        min_y = Int(scrxy(0).y)
-        If Int(scrxy1(0).y) < min_y Then min_y = Int(scrxy1(0).y)
-        If Int(scrxy2(0).y) < min_y Then min_y = Int(scrxy2(0).y)
-        If Int(scrxy3(0).y) < min_y Then min_y = Int(scrxy3(0).y)
-        If Int(scrxy4(0).y) < min_y Then min_y = Int(scrxy4(0).y)
+        min_y = Int(scrxy.y)
+        If Int(scrxy1.y) < min_y Then min_y = Int(scrxy1.y)
+        If Int(scrxy2.y) < min_y Then min_y = Int(scrxy2.y)
+        If Int(scrxy3.y) < min_y Then min_y = Int(scrxy3.y)
+        If Int(scrxy4.y) < min_y Then min_y = Int(scrxy4.y)
 
         ' Maps the reciprocal view's corners at ±200 px back to indices. Only two corners are
         ' needed, because the other two are their negatives and give the same absolute values.
-        scr(0).x = 200 / picscale * kunitvectorA.x : scr(0).y = 200 / picscale * kunitvectorA.x
-        scr1(0).x = -200 / picscale * kunitvectorA.x : scr1(0).y = 200 / picscale * kunitvectorA.x
-        scrxy(0) = T2.Operate(scr(0))
-        scrxy1(0) = T2.Operate(scr1(0))
+        scr.x = 200 / picscale * kunitvectorA.x : scr.y = 200 / picscale * kunitvectorA.x
+        scr1.x = -200 / picscale * kunitvectorA.x : scr1.y = 200 / picscale * kunitvectorA.x
+        scrxy = T2.Operate(scr)
+        scrxy1 = T2.Operate(scr1)
 
-        upper = Int(Math.Abs(scrxy(0).x))
-        If Int(Math.Abs(scrxy1(0).x)) > upper Then upper = Int(Math.Abs(scrxy1(0).x))
-        lower = Int(Math.Abs(scrxy(0).y))
-        If Int(Math.Abs(scrxy1(0).y)) > lower Then lower = Int(Math.Abs(scrxy1(0).y))
+        upper = Int(Math.Abs(scrxy.x))
+        If Int(Math.Abs(scrxy1.x)) > upper Then upper = Int(Math.Abs(scrxy1.x))
+        lower = Int(Math.Abs(scrxy.y))
+        If Int(Math.Abs(scrxy1.y)) > lower Then lower = Int(Math.Abs(scrxy1.y))
 
         ' Int floors, so the negative ends get one extra index. leftBound and rightBound are the
         ' lower limits for a and b.
@@ -629,8 +628,8 @@ Public Class frmRHEED
                         ' and 9 px dots are offset by 199, 197 and 196 so they all share that
                         ' centre. Lattice points are drawn after the domain offsets, so
                         ' integer-order points show on top.
-                        scr(0) = slp_acc.Multiply(picscale / kunitvectorA.x)
-                        gr_rhrd.FillEllipse(SSLBrush, CSng(199 + scr(0).x), CSng(199 - scr(0).y), 3, 3)
+                        scr = slp_acc.Multiply(picscale / kunitvectorA.x)
+                        gr_rhrd.FillEllipse(SSLBrush, CSng(199 + scr.x), CSng(199 - scr.y), 3, 3)
                     Next d
                 Next b
             Next a
@@ -640,8 +639,8 @@ Public Class frmRHEED
             For b = rightBound To lower
                 p = kunit1.Multiply(a)
                 pp = p.Add(kunit2.Multiply(b))
-                scr(0) = pp.Multiply(picscale / kunitvectorA.x)
-                gr_rhrd.FillEllipse(SLBrush, CSng(197 + scr(0).x), CSng(197 - scr(0).y), 7, 7)
+                scr = pp.Multiply(picscale / kunitvectorA.x)
+                gr_rhrd.FillEllipse(SLBrush, CSng(197 + scr.x), CSng(197 - scr.y), 7, 7)
             Next b
         Next a
         gr_rhrd.FillEllipse(OBrush, 196, 196, 9, 9)
