@@ -281,14 +281,14 @@ Public Class frmRHEED
 
         Dim i As Integer, a As Integer, b As Integer, ia As Integer, ib As Integer
         Dim det As Integer
-        Dim ch() As Object
+        Dim taken() As Boolean
         ' det is rounded into an Integer. Its absolute value is taken, because det sizes the arrays
         ' and bounds both loops; the offsets mod det are the same set for either sign of the
         ' determinant. The identity gives one offset at (0, 0).
         det = Math.Abs(_surface.SS.Determinant())
         Max_slp = det * det
         ReDim slp_a(Max_slp - 1)
-        ReDim ch(Max_slp - 1)
+        ReDim taken(Max_slp - 1)
         i = 0
 
         For a = 0 To det - 1
@@ -304,14 +304,14 @@ Public Class frmRHEED
                 Do While ib < 0
                     ib = ib + det
                 Loop
-                ' ch marks pairs already taken (an unset entry compares equal to 0), so duplicate
-                ' images are counted once and Max_slp ends as the number of distinct offsets.
+                ' taken marks the pairs already listed, so duplicate images are counted once and
+                ' Max_slp ends as the number of distinct offsets.
                 ' Example: SS = 2·identity gives det 4, pairs from {0, 2}², four offsets, scaled
                 ' below to {0, 0.5}².
-                If ch(ia * det + ib) = 0 Then
+                If Not taken(ia * det + ib) Then
                     slp_a(i).x = ia
                     slp_a(i).y = ib
-                    ch(ia * det + ib) = 1
+                    taken(ia * det + ib) = True
                     i = i + 1
                 End If
             Next b
