@@ -488,8 +488,8 @@ Public Class frmRHEED
         If Not Me.Created Then Return
         If bLoading Then Return
 
-        Dim gr1, gr_rhrd As Drawing.Graphics
-        Dim a, b, c, d, lower, upper, leftBound, rightBound As Integer
+        Dim grRHEED, grRL As Drawing.Graphics
+        Dim a, b, c, d, max_b, max_a, min_a, min_b As Integer
         Dim l As Double
         Dim picscale As Integer = 160
         Dim p, pp, slp_acc As Vector
@@ -499,18 +499,18 @@ Public Class frmRHEED
         ' boxes never show a half-drawn image. The swaps below test the same Image references, so
         ' these picks and those swaps must stay paired.
         If picRHEED.Image Is bit1 Then
-            gr1 = Drawing.Graphics.FromImage(bit2)
+            grRHEED = Drawing.Graphics.FromImage(bit2)
         Else
-            gr1 = Drawing.Graphics.FromImage(bit1)
+            grRHEED = Drawing.Graphics.FromImage(bit1)
         End If
         If picReciprocalLattice.Image Is bitRL1 Then
-            gr_rhrd = Drawing.Graphics.FromImage(bitRL2)
+            grRL = Drawing.Graphics.FromImage(bitRL2)
         Else
-            gr_rhrd = Drawing.Graphics.FromImage(bitRL1)
+            grRL = Drawing.Graphics.FromImage(bitRL1)
         End If
 
-        gr1.Clear(Drawing.Color.DarkGreen)
-        gr_rhrd.Clear(Drawing.Color.White)
+        grRHEED.Clear(Drawing.Color.DarkGreen)
+        grRL.Clear(Drawing.Color.White)
 
         Dim k1x, k1y, k2x, k2y As Double
         ' The wave-vector length grows with √E, where E is in keV. Example: 15 keV gives about
@@ -607,19 +607,18 @@ Public Class frmRHEED
         scrxy = T2.Operate(scr)
         scrxy1 = T2.Operate(scr1)
 
-        upper = Int(Math.Abs(scrxy.x))
-        If Int(Math.Abs(scrxy1.x)) > upper Then upper = Int(Math.Abs(scrxy1.x))
-        lower = Int(Math.Abs(scrxy.y))
-        If Int(Math.Abs(scrxy1.y)) > lower Then lower = Int(Math.Abs(scrxy1.y))
+        max_a = Int(Math.Abs(scrxy.x))
+        If Int(Math.Abs(scrxy1.x)) > max_a Then max_a = Int(Math.Abs(scrxy1.x))
+        max_b = Int(Math.Abs(scrxy.y))
+        If Int(Math.Abs(scrxy1.y)) > max_b Then max_b = Int(Math.Abs(scrxy1.y))
 
-        ' Int floors, so the negative ends get one extra index. leftBound and rightBound are the
-        ' lower limits for a and b.
-        leftBound = -upper - 1
-        rightBound = -lower - 1
+        ' Int floors, so the negative ends get one extra index.
+        min_a = -max_a - 1
+        min_b = -max_b - 1
 
         For c = 0 To slp_D2.Count - 1
-            For a = leftBound To upper
-                For b = rightBound To lower
+            For a = min_a To max_a
+                For b = min_b To max_b
                     p = kunit1.Multiply(a)
                     pp = p.Add(kunit2.Multiply(b))
                     For d = 0 To slp_D2.Item(c).Length - 1
@@ -629,21 +628,21 @@ Public Class frmRHEED
                         ' centre. Lattice points are drawn after the domain offsets, so
                         ' integer-order points show on top.
                         scr = slp_acc.Multiply(picscale / kunitvectorA.x)
-                        gr_rhrd.FillEllipse(SSLBrush, CSng(199 + scr.x), CSng(199 - scr.y), 3, 3)
+                        grRL.FillEllipse(SSLBrush, CSng(199 + scr.x), CSng(199 - scr.y), 3, 3)
                     Next d
                 Next b
             Next a
         Next c
 
-        For a = leftBound To upper
-            For b = rightBound To lower
+        For a = min_a To max_a
+            For b = min_b To max_b
                 p = kunit1.Multiply(a)
                 pp = p.Add(kunit2.Multiply(b))
                 scr = pp.Multiply(picscale / kunitvectorA.x)
-                gr_rhrd.FillEllipse(SLBrush, CSng(197 + scr.x), CSng(197 - scr.y), 7, 7)
+                grRL.FillEllipse(SLBrush, CSng(197 + scr.x), CSng(197 - scr.y), 7, 7)
             Next b
         Next a
-        gr_rhrd.FillEllipse(OBrush, 196, 196, 9, 9)
+        grRL.FillEllipse(OBrush, 196, 196, 9, 9)
 
         For c = 0 To slp_D2.Count - 1
             For a = min_x To max_x
@@ -671,7 +670,7 @@ Public Class frmRHEED
                             d2 = K1 / slp_acc.y * sd
                             ' The 3 px fractional spots and the 5 px integer spots below are both
                             ' centred on (250.5 + d1, 250.5 − d2).
-                            gr1.FillEllipse(RHEEDSPOTBrush, CSng(250 + d1 - 1), CSng(250 - d2 - 1), 3, 3)
+                            grRHEED.FillEllipse(RHEEDSPOTBrush, CSng(250 + d1 - 1), CSng(250 - d2 - 1), 3, 3)
                         End If
                     Next d
                 Next b
@@ -691,20 +690,20 @@ Public Class frmRHEED
                     K1 = -Math.Sqrt(k2Abs2 - v1.Abs2)
                     d1 = v1.x / v1.y * sd
                     d2 = K1 / v1.y * sd
-                    gr1.FillEllipse(RHEEDSPOTBrush, CSng(248 + d1), CSng(248 - d2), 5, 5)
+                    grRHEED.FillEllipse(RHEEDSPOTBrush, CSng(248 + d1), CSng(248 - d2), 5, 5)
                 End If
             Next b
         Next a
 
         ' Covers everything below row 250 as the sample shadow. It must come after the spot loops
         ' and before the beam spot, so that the beam spot stays visible.
-        gr1.FillRectangle(RHEEDSHADOWBrush, 0, 250, 500, 50)
+        grRHEED.FillRectangle(RHEEDSHADOWBrush, 0, 250, 500, 50)
 
         ' Beam-spot height from the tangent of the glancing angle. With 2.6°, 20 cm and zoom 50, l
         ' ≈ −45 px, so the 7 px dot is centred near row 296, inside the shadow band.
         l = k2y / k2x * _beemsetting.ScreenDistance
         l *= _beemsetting.Scale
-        gr1.FillEllipse(RHEEDSPOTBrush, 247, CSng(250 - l - 3), 7, 7)
+        grRHEED.FillEllipse(RHEEDSPOTBrush, 247, CSng(250 - l - 3), 7, 7)
 
         ' Skipped for a non-positive zoom, where the logarithm is undefined.
         If (_beemsetting.Scale > 0) Then
@@ -729,9 +728,9 @@ Public Class frmRHEED
                 unitlength2 = 5
             End If
 
-            gr1.DrawLine(ScalePen, 100, 275, _
+            grRHEED.DrawLine(ScalePen, 100, 275, _
                 CSng(100 + unitlength2 * unit1 * _beemsetting.Scale), 275)
-            gr1.DrawString(Format(unitlength2 * unit1, "") & "cm", _
+            grRHEED.DrawString(Format(unitlength2 * unit1, "") & "cm", _
                 ScaleFont, ScaleBrush, New Drawing.RectangleF(150, 280, 100, 20))
         End If
 
@@ -747,8 +746,8 @@ Public Class frmRHEED
             picRHEED.Image = bit1
         End If
 
-        gr1.Dispose()
-        gr_rhrd.Dispose()
+        grRHEED.Dispose()
+        grRL.Dispose()
 
     End Sub
 
