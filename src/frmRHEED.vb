@@ -707,7 +707,6 @@ Public Class frmRHEED
 
         ' Skipped for a non-positive zoom, where the logarithm is undefined.
         If (_beemsetting.Scale > 0) Then
-            Dim range As Double
             Dim unitlength2 As Double
             Dim unit1 As Double
 
@@ -718,13 +717,11 @@ Public Class frmRHEED
             unit1 = Math.Pow(10, Int(Math.Log(100 / _beemsetting.Scale, 10)))
             unitlength2 = 100 / _beemsetting.Scale / unit1
 
-            range = unitlength2
-
-            If range < 2 Then
+            If unitlength2 < 2 Then
                 unitlength2 = 1
-            ElseIf range < 5 Then
+            ElseIf unitlength2 < 5 Then
                 unitlength2 = 2
-            ElseIf range < 10 Then
+            ElseIf unitlength2 < 10 Then
                 unitlength2 = 5
             End If
 
