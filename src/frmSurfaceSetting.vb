@@ -279,13 +279,13 @@ Public Class frmSurfaceSetting
         numRecpAngle.Value = CType(kangle, Decimal)
         numRecpALength.Value = CType(akl, Decimal)
         numRecpBLength.Value = CType(bkl, Decimal)
-        numRecpAsA.Value = CType(BsB, Decimal)
-        numRecpAsB.Value = CType(-BsA, Decimal)
+        numRecpAsA.Value = BsB
+        numRecpAsB.Value = -BsA
         ' The reciprocal tab shows the adjugate of the real matrix, and txtRecpBase shows ub as
         ' the common denominator. Together they give the inverse transpose used for a*_s and b*_s.
         ' For example, a 2x2 matrix shows 2,0,0,2 over 4.
-        numRecpBsA.Value = CType(-AsB, Decimal)
-        numRecpBsB.Value = CType(AsA, Decimal)
+        numRecpBsA.Value = -AsB
+        numRecpBsB.Value = AsA
         txtRecpBase.Text = ub.ToString
         bCaliculating = False
     End Sub
@@ -608,7 +608,7 @@ Public Class frmSurfaceSetting
     Private Sub numRealAngle_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numRealAngle.ValueChanged
         If Me.Created = False Then Exit Sub
         If bCaliculating = True Then Exit Sub
-        angle = CType(numRealAngle.Value, Double)
+        angle = numRealAngle.Value
         CalcRecp()
         DrawLattice()
     End Sub
@@ -616,7 +616,7 @@ Public Class frmSurfaceSetting
     Private Sub numRealALength_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numRealALength.ValueChanged
         If Me.Created = False Then Exit Sub
         If bCaliculating = True Then Exit Sub
-        al = CType(numRealALength.Value, Double)
+        al = numRealALength.Value
         CalcRecp()
         DrawLattice()
     End Sub
@@ -624,7 +624,7 @@ Public Class frmSurfaceSetting
     Private Sub numRealBLength_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numRealBLength.ValueChanged
         If Me.Created = False Then Exit Sub
         If bCaliculating = True Then Exit Sub
-        bl = CType(numRealBLength.Value, Double)
+        bl = numRealBLength.Value
         CalcRecp()
         DrawLattice()
     End Sub
@@ -668,7 +668,7 @@ Public Class frmSurfaceSetting
     Private Sub numRecpAngle_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numRecpAngle.ValueChanged
         If Me.Created = False Then Exit Sub
         If bCaliculating = True Then Exit Sub
-        kangle = CType(numRecpAngle.Value, Double)
+        kangle = numRecpAngle.Value
         CalcReal()
         DrawLattice()
     End Sub
@@ -676,7 +676,7 @@ Public Class frmSurfaceSetting
     Private Sub numRecpALength_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numRecpALength.ValueChanged
         If Me.Created = False Then Exit Sub
         If bCaliculating = True Then Exit Sub
-        akl = CType(numRecpALength.Value, Double)
+        akl = numRecpALength.Value
         CalcReal()
         DrawLattice()
     End Sub
@@ -684,7 +684,7 @@ Public Class frmSurfaceSetting
     Private Sub numRecpBLength_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numRecpBLength.ValueChanged
         If Me.Created = False Then Exit Sub
         If bCaliculating = True Then Exit Sub
-        bkl = CType(numRecpBLength.Value, Double)
+        bkl = numRecpBLength.Value
         CalcReal()
         DrawLattice()
     End Sub
