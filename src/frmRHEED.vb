@@ -489,7 +489,7 @@ Public Class frmRHEED
         If bLoading Then Return
 
         Dim grRHEED, grRL As Drawing.Graphics
-        Dim a, b, c, d, max_b, max_a, min_a, min_b As Integer
+        Dim a, b, c, d, max_a, max_b, min_a, min_b As Integer
         Dim l As Double
         Dim picscale As Integer = 160
         Dim p, pp, slp_acc As Vector
